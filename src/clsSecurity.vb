@@ -22,7 +22,7 @@ Public Class clsSecurity
             inputByteArray = System.Convert.FromBase64String(inString)
             tdes.Key = md5.ComputeHash(System.Text.Encoding.ASCII.GetBytes(lscryptoKey))
             tdes.IV = lbtVector
-            retString = System.Text.Encoding.ASCII.GetString(tdes.CreateDecryptor().TransformFinalBlock(inputByteArray, 0, inputByteArray.Length))
+            retString = System.Text.Encoding.UTF8.GetString(tdes.CreateDecryptor().TransformFinalBlock(inputByteArray, 0, inputByteArray.Length))
         Catch ex As Exception
             Throw ex
         Finally
@@ -43,7 +43,7 @@ Public Class clsSecurity
         Dim md5 As MD5CryptoServiceProvider = New MD5CryptoServiceProvider
         Dim inputByteArray(-1) As Byte
         Try
-            inputByteArray = System.Text.Encoding.ASCII.GetBytes(inString)
+            inputByteArray = System.Text.Encoding.UTF8.GetBytes(inString)
             tdes.Key = md5.ComputeHash(System.Text.Encoding.ASCII.GetBytes(lscryptoKey))
             tdes.IV = lbtVector
             inString = System.Convert.ToBase64String(tdes.CreateEncryptor().TransformFinalBlock(inputByteArray, 0, inputByteArray.Length))

@@ -24,6 +24,9 @@ Public Class SecurityTests
             form.Controls("txtText").Text = "Hello world"
             Assert.Equal("9MthSrMpgOhVqRSf8CTc0Q==", Click(form, "btnEncrypt"))
             Assert.Equal("Hello world", Click(form, "btnDecrypt"))
+            form.Controls("txtText").Text = "Grüße"
+            Click(form, "btnEncrypt")
+            Assert.Equal("Grüße", Click(form, "btnDecrypt"))
         End Using
     End Sub
 
