@@ -46,8 +46,7 @@ Public Class clsSecurity
             inputByteArray = System.Text.Encoding.UTF8.GetBytes(inString)
             tdes.Key = md5.ComputeHash(System.Text.Encoding.ASCII.GetBytes(lscryptoKey))
             tdes.IV = lbtVector
-            inString = System.Convert.ToBase64String(tdes.CreateEncryptor().TransformFinalBlock(inputByteArray, 0, inputByteArray.Length))
-            Return inString
+            Return System.Convert.ToBase64String(tdes.CreateEncryptor().TransformFinalBlock(inputByteArray, 0, inputByteArray.Length))
         Catch ce As CryptographicException
             Throw ce
         Catch fe As FormatException
